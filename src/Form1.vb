@@ -181,9 +181,8 @@ Public Class Form1
                 Dim idx As Int32 = txt_FirstInputSlot.NumericValueInteger
                 If idx >= 0 Then
                     Dim value As Int32 = Pribevel.Slots.ReadSlot_NoNan(idx)
-                    ' Wraps a reading into 0..127, e.g. 130 gives 2. Mod keeps the sign of the
-                    ' reading, so the wrap holds only for readings of 0 or more.
-                    value = value Mod 128
+                    ' Wraps a reading into 0..127, e.g. 130 gives 2 and -1 gives 127.
+                    value = ((value Mod 128) + 128) Mod 128
 
                     SetNewColor(RgbArray(value).r, RgbArray(value).g, RgbArray(value).b)
                 End If
