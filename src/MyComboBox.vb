@@ -28,7 +28,8 @@ Public Class MyComboBox
         If e.Index < 0 Then Exit Sub
         Dim back As Color = DropDown_BackColor
         Dim fore As Color = DropDown_ForeColor
-        If (e.State And DrawItemState.ComboBoxEdit) <> 0 Then
+        Dim isEdit As Boolean = (e.State And DrawItemState.ComboBoxEdit) <> 0
+        If isEdit Then
             back = BackColor
             fore = ForeColor
         ElseIf (e.State And DrawItemState.Selected) <> 0 Then
@@ -42,7 +43,7 @@ Public Class MyComboBox
             New Point(e.Bounds.X + TextPosition, e.Bounds.Y), fore)
 
         ' The list's frame: its sides on every item, its top on the first, its bottom on the last.
-        If (e.State And DrawItemState.ComboBoxEdit) = 0 AndAlso DropDown_BorderColor.A > 0 Then
+        If Not isEdit AndAlso DropDown_BorderColor.A > 0 Then
             Using p As New Pen(DropDown_BorderColor)
                 Dim rc As Rectangle = e.Bounds
                 e.Graphics.DrawLine(p, rc.Left, rc.Top, rc.Left, rc.Bottom)
