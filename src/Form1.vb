@@ -389,10 +389,10 @@ Public Class Form1
 
 
         ' Increment angle
-        rd = (rd + vela) Mod 1000
+        rd = ((rd + vela) Mod 1000 + 1000) Mod 1000
         ' Each phase runs from 0 to 1000 for one full cycle.
-        gd = (gd + velb) Mod 1000
-        bd = (bd + velc) Mod 1000
+        gd = ((gd + velb) Mod 1000 + 1000) Mod 1000
+        bd = ((bd + velc) Mod 1000 + 1000) Mod 1000
 
         Select Case ChangeMethod
 

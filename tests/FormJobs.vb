@@ -105,6 +105,11 @@ Public Class FormJobs
                          Raise(f.Timer1, "OnTick", EventArgs.Empty)
                          Assert.Equal(expected(m), Outputs(20))
                      Next
+                     ' A negative rate runs the triangle backward: phase 750 - 1000 wraps to 750.
+                     Slots.WriteSlot(70, -1000000)
+                     f.PollSlots()
+                     Raise(f.Timer1, "OnTick", EventArgs.Empty)
+                     Assert.Equal(500.0F, Outputs(20)(0))
 
                      ' Fixed rates when First input slot is -1, polled by the timer.
                      f.Timer1.Start()
