@@ -303,7 +303,7 @@ Public Class Form1
         ChangeMethod = cmb_Method.SelectedIndex
     End Sub
 
-    Private Sub TrackBar0_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_Red.LostFocus, TrackBar_Green.LostFocus, TrackBar_Blue.LostFocus
+    Private Sub TrackBar_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar_Red.LostFocus, TrackBar_Green.LostFocus, TrackBar_Blue.LostFocus
 
     End Sub
 
