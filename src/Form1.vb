@@ -156,7 +156,6 @@ Public Class Form1
                 ' Init input slots and manage pins
                 If idx >= 0 Then
 
-                    Dim value! = 500
                     Dim cnt As Int32
 
                     For cnt = 0 To txt_NumInputSlots.NumericValueInteger - 1
@@ -166,7 +165,7 @@ Public Class Form1
                         ' A slot above 500 presses its note. Only a new press changes the colour,
                         ' so a held slot does not retrigger, and the most recently pressed note
                         ' wins.
-                        If num > value Then
+                        If num > 500 Then
                             PlayingNotes_Press(cnt)
                         Else
                             PlayingNotes_Release(cnt)
