@@ -329,7 +329,7 @@ Public Class Form1
 
 #Region "Send color to arduino"
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim f! = CSng(txt_ChangeSpeed.NumericValue) / 100
+        Dim f! = txt_ChangeSpeed.NumericValue / 100
 
         ' Each 10 ms tick closes the fraction f of the gap to the target. At speed 30, going from
         ' 0 toward 1000 gives 300, 510, 657. Speed is limited to 1..100, so f stays in 0.01..1 and
