@@ -387,9 +387,8 @@ Public Class Form1
         End If
 
 
-        ' Increment angle
+        ' Increment angle. Each phase runs from 0 to 1000 for one full cycle.
         rd = ((rd + vela) Mod 1000 + 1000) Mod 1000
-        ' Each phase runs from 0 to 1000 for one full cycle.
         gd = ((gd + velb) Mod 1000 + 1000) Mod 1000
         bd = ((bd + velc) Mod 1000 + 1000) Mod 1000
 
@@ -414,26 +413,23 @@ Public Class Form1
     End Sub
 
     Private Sub SetNewColor_Sinusoidal(ByVal r#, ByVal g#, ByVal b#)
-        ' Normalize to +-500
-        NewColor.r = r * 500 + 500
         ' Maps sin -1..1 to 0..1000.
+        NewColor.r = r * 500 + 500
         NewColor.g = g * 500 + 500
         NewColor.b = b * 500 + 500
     End Sub
 
     Private Sub SetNewColor_SemiSinusoidal(ByVal r#, ByVal g#, ByVal b#)
-        ' Normalize to +500
-        NewColor.r = Math.Abs(r) * 1000
         ' |sin| gives two humps per cycle, each rising from 0 to 1000.
+        NewColor.r = Math.Abs(r) * 1000
         NewColor.g = Math.Abs(g) * 1000
         NewColor.b = Math.Abs(b) * 1000
     End Sub
 
     Private Sub SetNewColor_Triangular(ByVal r#, ByVal g#, ByVal b#)
-        ' Normalize to +500
-        If r >= 500 Then r = 1000 - r
         ' Folds the phase at 500 to make a triangle: 250 and 750 both give 500, 0 gives 0, and 500
         ' gives 1000.
+        If r >= 500 Then r = 1000 - r
         If g >= 500 Then g = 1000 - g
         If b >= 500 Then b = 1000 - b
 
